@@ -29,7 +29,6 @@ Friend Class tcpComm
 	Dim ip_connesso As String
 	Const localport As Integer = 30304
 	Const remoteport As Integer = 30303
-	Const broadcastAddress As String = "255.255.255.255"
 
 
 	Dim UDPrx As UdpClient
@@ -309,7 +308,7 @@ Friend Class tcpComm
 
 		' Connecting to the broadcast address lets Send reach port 30303 on every host without
 		' naming an endpoint.
-		UDPtx.Connect(broadcastAddress, remoteport)
+		UDPtx.Connect(My.Settings.BroadcastAddress, remoteport)
 	End Sub
 
 
@@ -769,7 +768,7 @@ cmdConn_Click_Error:
 			Exit Sub
 		End If
 
-		If (Mid(strData, 1, 21) = "Trovato IXREREN Ethernet") Then
+		If (Mid(strData, 1, 21) = "Trovato IXREREN Ether") Then
 			For i = 1 To comboDiscover.Items.Count
 				' A bridge already listed with the same IP and MAC is not added again, and the
 				' jump skips the acknowledgement checks as well.
