@@ -55,8 +55,8 @@ Public Class ConnectionTests
     End Sub
 
     <Fact>
-    Public Sub ConnectWithAPortThatIsNotANumberShowsTheError()
-        Assert.Equal({"Connessione"}, Connect("abc"))
+    Public Sub ConnectWithAnEmptyPortShowsTheError()
+        Assert.Equal({"Connessione"}, Connect(""))
         Assert.True(WaitFor(Function(f) f.connesso.Text = "Errore di connessione", 2))
         Assert.True(OnUi(Function(f) f.cmdConn.Enabled))
     End Sub
