@@ -220,7 +220,7 @@ Friend Class tcpComm
 							If Reset_from_appli = False Then
 								Combo1.SelectedIndex = 0
 							Else
-								Combo1.SelectedIndex = Save_index
+								Combo1.SelectedIndex = Math.Min(Save_index, Combo1.Items.Count - 1)
 							End If
 
 						End If
@@ -524,7 +524,8 @@ cmdConn_Click_Error:
 
 	End Sub
 	''' <summary>
-	''' Sets state 0 at once, so the next timer tick shows the not-connected text.
+	''' Sets state 0 at once, so the next timer tick shows the not-connected text. A connect still
+	''' pending (state 6) has its socket closed, as the timeout in Timer_Conn does.
 	''' </summary>
 	Private Sub cmdDisc_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdDisc.Click
 		If TCPcon Is Nothing Then Exit Sub
@@ -532,6 +533,8 @@ cmdConn_Click_Error:
 		If (TCPcon.Client Is Nothing = False) Then
 			If TCPcon.Connected = True Then
 				TCPcon.Close()
+			ElseIf stato = 6 Then
+				TCPcon.Client.Close()
 			End If
 		End If
 
