@@ -16,10 +16,8 @@ Module Varie
     Public TestTimer As Double
 
     Public Function Hex_To_Dec(ByVal esa As String) As Integer
-        Dim i As Integer
         ' Example: "1F" gives 31 and "FFFFFFFF" gives -1; empty or non-hex text throws.
-        i = Convert.ToInt32(esa, 16)
-        Hex_To_Dec = i
+        Hex_To_Dec = Convert.ToInt32(esa, 16)
 
     End Function
 

@@ -216,7 +216,7 @@ Friend Class tcpComm
 
 						' If it is not an IP v6 address then add it
 						If Not strIpAddress.Contains("::") Then
-							Combo1.Items.Add("" & strIpAddress)
+							Combo1.Items.Add(strIpAddress)
 							If Reset_from_appli = False Then
 								Combo1.SelectedIndex = 0
 							Else
@@ -568,19 +568,19 @@ cmdConn_Click_Error:
 		End If
 
 		If stato = 0 Then
-			connesso.Text = CStr(stato_no_con)
+			connesso.Text = stato_no_con
 		End If
 		If stato = 6 Then
-			connesso.Text = CStr(stato_ricerca_con)
+			connesso.Text = stato_ricerca_con
 		End If
 		If stato = 7 Then
-			connesso.Text = CStr(stato_connesso)
+			connesso.Text = stato_connesso
 			Bt_test.Enabled = True
 			tb_test.Enabled = True
 		End If
 
 		If stato = 9 Then
-			connesso.Text = CStr(stato_err)
+			connesso.Text = stato_err
 		End If
 
 	End Sub
@@ -619,7 +619,6 @@ cmdConn_Click_Error:
 	''' and newMask follow the same rule.
 	''' </summary>
 	Private Sub newGate_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles newGate.Validating
-		Dim Cancel As Boolean = eventArgs.Cancel
 		Dim Index As Short = newGate.GetIndex(eventSender)
 
 		If Not IsNumeric(newGate(Index).Text) Then
@@ -627,11 +626,8 @@ cmdConn_Click_Error:
 		ElseIf (Val(newGate(Index).Text) < 0) Or (Val(newGate(Index).Text) > 255) Then
 			newGate(Index).Text = "0"
 		End If
-
-		eventArgs.Cancel = Cancel
 	End Sub
 	Private Sub newIP_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles newIP.Validating
-		Dim Cancel As Boolean = eventArgs.Cancel
 		Dim Index As Short = newIP.GetIndex(eventSender)
 
 		If Not IsNumeric(newIP(Index).Text) Then
@@ -639,11 +635,8 @@ cmdConn_Click_Error:
 		ElseIf (Val(newIP(Index).Text) < 0) Or (Val(newIP(Index).Text) > 255) Then
 			newIP(Index).Text = "0"
 		End If
-
-		eventArgs.Cancel = Cancel
 	End Sub
 	Private Sub newMask_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles newMask.Validating
-		Dim Cancel As Boolean = eventArgs.Cancel
 		Dim Index As Short = newMask.GetIndex(eventSender)
 
 		If Not IsNumeric(newMask(Index).Text) Then
@@ -651,15 +644,12 @@ cmdConn_Click_Error:
 		ElseIf (Val(newMask(Index).Text) < 0) Or (Val(newMask(Index).Text) > 255) Then
 			newMask(Index).Text = "0"
 		End If
-		eventArgs.Cancel = Cancel
 	End Sub
 	''' <summary>
 	''' Non-numeric or out-of-range input becomes 502. Spaces are then added on the left up to 5
 	''' characters, so "502" becomes "  502". The bridge receives the port as exactly this text.
 	''' </summary>
 	Private Sub newPort_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles newPort.Validating
-		Dim Cancel As Boolean = eventArgs.Cancel
-
 		If Not IsNumeric(newPort.Text) Then
 			newPort.Text = "502"
 		End If
@@ -673,21 +663,16 @@ cmdConn_Click_Error:
 				newPort.Text = " " + newPort.Text
 			Next
 		End If
-		eventArgs.Cancel = Cancel
 	End Sub
 	''' <summary>
 	''' PortIP is not padded. It is only read through CInt in cmdConn_Click.
 	''' </summary>
 	Private Sub PortIP_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles PortIP.Validating
-		Dim Cancel As Boolean = eventArgs.Cancel
-
 		If Not IsNumeric(PortIP.Text) Then
 			PortIP.Text = 502
 		ElseIf (Val(PortIP.Text) > 65535) Or (Val(PortIP.Text) < 1) Then
 			PortIP.Text = 502
 		End If
-
-		eventArgs.Cancel = Cancel
 	End Sub
 	Private Sub Read_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Read.Click
 		Dim now As Double
