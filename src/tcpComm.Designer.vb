@@ -22,7 +22,7 @@
 	'Required by the Windows Form Designer
 	Private components As System.ComponentModel.IContainer
 	Public ToolTip1 As System.Windows.Forms.ToolTip
-	Public WithEvents Combo1 As System.Windows.Forms.ComboBox
+	Public WithEvents comboNetwork As System.Windows.Forms.ComboBox
 	Public WithEvents ComboFirmware As System.Windows.Forms.ComboBox
 	Public WithEvents comboMac As System.Windows.Forms.ComboBox
 	Public WithEvents comboDiscover As System.Windows.Forms.ComboBox
@@ -68,8 +68,8 @@
 	Public WithEvents lblImp2 As System.Windows.Forms.Label
 	Public WithEvents lblImp1 As System.Windows.Forms.Label
 	Public WithEvents FrameNew As System.Windows.Forms.GroupBox
-	Public WithEvents Label2 As System.Windows.Forms.Label
-	Public WithEvents Label1 As System.Windows.Forms.Label
+	Public WithEvents lblNetwork As System.Windows.Forms.Label
+	Public WithEvents lblVersion As System.Windows.Forms.Label
 	Public WithEvents lblFirm As System.Windows.Forms.Label
 	Public WithEvents lblMACB As System.Windows.Forms.Label
 	Public WithEvents lblIPB As System.Windows.Forms.Label
@@ -84,7 +84,7 @@
     Me.components = New System.ComponentModel.Container()
     Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(tcpComm))
     Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
-    Me.Combo1 = New System.Windows.Forms.ComboBox()
+    Me.comboNetwork = New System.Windows.Forms.ComboBox()
     Me.ComboFirmware = New System.Windows.Forms.ComboBox()
     Me.comboMac = New System.Windows.Forms.ComboBox()
     Me.comboDiscover = New System.Windows.Forms.ComboBox()
@@ -134,8 +134,8 @@
     Me.lblImp4 = New System.Windows.Forms.Label()
     Me.lblImp2 = New System.Windows.Forms.Label()
     Me.lblImp1 = New System.Windows.Forms.Label()
-    Me.Label2 = New System.Windows.Forms.Label()
-    Me.Label1 = New System.Windows.Forms.Label()
+    Me.lblNetwork = New System.Windows.Forms.Label()
+    Me.lblVersion = New System.Windows.Forms.Label()
     Me.lblFirm = New System.Windows.Forms.Label()
     Me.lblMACB = New System.Windows.Forms.Label()
     Me.lblIPB = New System.Windows.Forms.Label()
@@ -152,16 +152,16 @@
     CType(Me.newMask, System.ComponentModel.ISupportInitialize).BeginInit()
     Me.SuspendLayout()
     '
-    'Combo1
+    'comboNetwork
     '
-    Me.Combo1.Cursor = System.Windows.Forms.Cursors.Default
-    Me.Combo1.Font = New System.Drawing.Font("Arial", 10.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-    Me.Combo1.ForeColor = System.Drawing.SystemColors.WindowText
-    Me.Combo1.Location = New System.Drawing.Point(590, 9)
-    Me.Combo1.Name = "Combo1"
-    Me.Combo1.RightToLeft = System.Windows.Forms.RightToLeft.No
-    Me.Combo1.Size = New System.Drawing.Size(253, 24)
-    Me.Combo1.TabIndex = 50
+    Me.comboNetwork.Cursor = System.Windows.Forms.Cursors.Default
+    Me.comboNetwork.Font = New System.Drawing.Font("Arial", 10.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+    Me.comboNetwork.ForeColor = System.Drawing.SystemColors.WindowText
+    Me.comboNetwork.Location = New System.Drawing.Point(590, 9)
+    Me.comboNetwork.Name = "comboNetwork"
+    Me.comboNetwork.RightToLeft = System.Windows.Forms.RightToLeft.No
+    Me.comboNetwork.Size = New System.Drawing.Size(253, 24)
+    Me.comboNetwork.TabIndex = 50
     '
     'ComboFirmware
     '
@@ -825,29 +825,29 @@
     Me.lblImp1.TabIndex = 30
     Me.lblImp1.Text = "Indirizzo  IP"
     '
-    'Label2
+    'lblNetwork
     '
-    Me.Label2.Cursor = System.Windows.Forms.Cursors.Default
-    Me.Label2.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-    Me.Label2.ForeColor = System.Drawing.SystemColors.ControlText
-    Me.Label2.Location = New System.Drawing.Point(459, 11)
-    Me.Label2.Name = "Label2"
-    Me.Label2.RightToLeft = System.Windows.Forms.RightToLeft.No
-    Me.Label2.Size = New System.Drawing.Size(141, 27)
-    Me.Label2.TabIndex = 51
-    Me.Label2.Text = "Reti disponibili:"
+    Me.lblNetwork.Cursor = System.Windows.Forms.Cursors.Default
+    Me.lblNetwork.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+    Me.lblNetwork.ForeColor = System.Drawing.SystemColors.ControlText
+    Me.lblNetwork.Location = New System.Drawing.Point(459, 11)
+    Me.lblNetwork.Name = "lblNetwork"
+    Me.lblNetwork.RightToLeft = System.Windows.Forms.RightToLeft.No
+    Me.lblNetwork.Size = New System.Drawing.Size(141, 27)
+    Me.lblNetwork.TabIndex = 51
+    Me.lblNetwork.Text = "Reti disponibili:"
     '
-    'Label1
+    'lblVersion
     '
-    Me.Label1.Cursor = System.Windows.Forms.Cursors.Default
-    Me.Label1.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-    Me.Label1.ForeColor = System.Drawing.SystemColors.ControlText
-    Me.Label1.Location = New System.Drawing.Point(28, 621)
-    Me.Label1.Name = "Label1"
-    Me.Label1.RightToLeft = System.Windows.Forms.RightToLeft.No
-    Me.Label1.Size = New System.Drawing.Size(197, 19)
-    Me.Label1.TabIndex = 49
-    Me.Label1.Text = "PWIN33 Rev.0.8"
+    Me.lblVersion.Cursor = System.Windows.Forms.Cursors.Default
+    Me.lblVersion.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+    Me.lblVersion.ForeColor = System.Drawing.SystemColors.ControlText
+    Me.lblVersion.Location = New System.Drawing.Point(28, 621)
+    Me.lblVersion.Name = "lblVersion"
+    Me.lblVersion.RightToLeft = System.Windows.Forms.RightToLeft.No
+    Me.lblVersion.Size = New System.Drawing.Size(197, 19)
+    Me.lblVersion.TabIndex = 49
+    Me.lblVersion.Text = "PWIN33 Rev.0.8"
     '
     'lblFirm
     '
@@ -919,7 +919,7 @@
     Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
     Me.BackColor = System.Drawing.Color.LightBlue
     Me.ClientSize = New System.Drawing.Size(852, 652)
-    Me.Controls.Add(Me.Combo1)
+    Me.Controls.Add(Me.comboNetwork)
     Me.Controls.Add(Me.ComboFirmware)
     Me.Controls.Add(Me.comboMac)
     Me.Controls.Add(Me.comboDiscover)
@@ -929,8 +929,8 @@
     Me.Controls.Add(Me.txtOutput)
     Me.Controls.Add(Me.cmdFind)
     Me.Controls.Add(Me.FrameNew)
-    Me.Controls.Add(Me.Label2)
-    Me.Controls.Add(Me.Label1)
+    Me.Controls.Add(Me.lblNetwork)
+    Me.Controls.Add(Me.lblVersion)
     Me.Controls.Add(Me.lblFirm)
     Me.Controls.Add(Me.lblMACB)
     Me.Controls.Add(Me.lblIPB)

@@ -53,9 +53,9 @@ Friend Class tcpComm
 	End Sub
 
 	''' <summary>
-	''' Rebinds both UDP sockets to the local address in Combo1 and restarts the receiver.
-	''' closeasync asks the worker to stop. The loop waits at most 0.5 s for it, pumping messages so
-	''' RunWorkerCompleted can run and clear the flag.
+	''' Rebinds both UDP sockets to the local address in comboNetwork and restarts the
+	''' receiver. closeasync asks the worker to stop. The loop waits at most 0.5 s for it, pumping
+	''' messages so RunWorkerCompleted can run and clear the flag.
 	''' </summary>
 	Private Sub iniUDP()
 
@@ -71,9 +71,9 @@ Friend Class tcpComm
 		UDPtx.Close()
 		UDPrx.Close()
 
-		' All later traffic uses this address, so a change in Combo1 only takes effect at the next
-		' call here.
-		localpt.Address = System.Net.IPAddress.Parse(Combo1.Text)
+		' All later traffic uses this address, so a change in comboNetwork only takes effect at the
+		' next call here.
+		localpt.Address = System.Net.IPAddress.Parse(comboNetwork.Text)
 
 		InitializeReceiver()
 		InitializeSender()
@@ -86,8 +86,8 @@ Friend Class tcpComm
 	''' <summary>
 	''' Runs discovery. Each pass rebinds, waits 0.2 s, broadcasts "IXREREN" and listens for 0.5 s.
 	''' The round lasts 5 / (bridges + 1) seconds: 5 s while none are found, 2.5 s once one is. If
-	''' no bridge answers and Combo1 has more local addresses, the user is asked whether to try the
-	''' next one.
+	''' no bridge answers and comboNetwork has more local addresses, the user is asked whether to
+	''' try the next one.
 	''' </summary>
 	Private Sub cmdFind_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdFind.Click
 		Dim now As Double
@@ -141,11 +141,11 @@ Friend Class tcpComm
 			Loop
 
 			If comboDiscover.Items.Count = 0 Then
-				If Combo1.SelectedIndex < (Combo1.Items.Count() - 1) Then
+				If comboNetwork.SelectedIndex < (comboNetwork.Items.Count() - 1) Then
 					If MsgBox(message_altra, MsgBoxStyle.Information + MsgBoxStyle.YesNo, message_title(0)) = MsgBoxResult.Yes Then
-						' Changing the index changes Combo1.Text, which iniUDP binds to on the
+						' Changing the index changes comboNetwork.Text, which iniUDP binds to on the
 						' next pass.
-						Combo1.SelectedIndex = Combo1.SelectedIndex + 1
+						comboNetwork.SelectedIndex = comboNetwork.SelectedIndex + 1
 					Else
 						Exit Do
 					End If
@@ -185,8 +185,8 @@ Friend Class tcpComm
 	End Sub
 
 	''' <summary>
-	''' Lists the local addresses from WMI in Combo1, skipping any that contain "::". The selected
-	''' index is set after every add.
+	''' Lists the local addresses from WMI in comboNetwork, skipping any that contain "::". The
+	''' selected index is set after every add.
 	''' </summary>
 	Private Sub FindNetworkCard()
 		Try
@@ -216,11 +216,11 @@ Friend Class tcpComm
 
 						' If it is not an IP v6 address then add it
 						If Not strIpAddress.Contains("::") Then
-							Combo1.Items.Add(strIpAddress)
+							comboNetwork.Items.Add(strIpAddress)
 							If Reset_from_appli = False Then
-								Combo1.SelectedIndex = 0
+								comboNetwork.SelectedIndex = 0
 							Else
-								Combo1.SelectedIndex = Math.Min(Save_index, Combo1.Items.Count - 1)
+								comboNetwork.SelectedIndex = Math.Min(Save_index, comboNetwork.Items.Count - 1)
 							End If
 
 						End If
@@ -330,7 +330,7 @@ Friend Class tcpComm
 
 		FindNetworkCard()
 		closeasync = False
-		localpt.Address = System.Net.IPAddress.Parse(Combo1.Text)
+		localpt.Address = System.Net.IPAddress.Parse(comboNetwork.Text)
 
 		InitializeReceiver()
 		InitializeSender()
@@ -442,7 +442,7 @@ Friend Class tcpComm
 			message_body(5) = language.ReadLine ' Messaggio relativo alla applicazione
 			message_title(4) = language.ReadLine
 
-			Label2.Text = language.ReadLine ' Testo label
+			lblNetwork.Text = language.ReadLine ' Testo label
 			message_altra = language.ReadLine ' Messaggio relativo alla applicazione
 			lb_test.Text = language.ReadLine ' Testo label
 
@@ -508,7 +508,7 @@ cmdConn_Click_Error:
 	''' <summary>
 	''' If no connection was ever started, TCPcon is Nothing and the exception is swallowed.
 	''' </summary>
-	Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Bt_test.Click
+	Private Sub Bt_test_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Bt_test.Click
 		Dim data_send() As Byte
 		Try
 
@@ -1366,7 +1366,7 @@ programma_UDP_Error:
 			If errCount >= 4 Then
 				MsgBox(Me.message_body(1), MsgBoxStyle.Critical, Me.message_title(1))
 				errCount = 0
-				Save_index = Combo1.SelectedIndex
+				Save_index = comboNetwork.SelectedIndex
 				ReloadTcpComm()
 				Exit Sub
 			End If
@@ -1378,7 +1378,7 @@ programma_UDP_Error:
 		errCount = 0
 
 		' Saved before ReloadTcpComm on both the success path and the failure path.
-		Save_index = Combo1.SelectedIndex
+		Save_index = comboNetwork.SelectedIndex
 
 		ReloadTcpComm()
 

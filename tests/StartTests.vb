@@ -6,7 +6,7 @@ Public Class StartTests
     Public Sub StartListsLocalAddressesChoicesAndTextsOfLangIni()
         Assert.True(WaitFor(Function(f) f.connesso.Text = "Non connesso", 5))
         OnUi(Sub(f)
-                 Dim networks = f.Combo1.Items.Cast(Of String)().ToList()
+                 Dim networks = f.comboNetwork.Items.Cast(Of String)().ToList()
                  Assert.Contains("127.0.0.1", networks)
                  Assert.DoesNotContain(networks, Function(a) a.Contains(":"))
                  Assert.Equal({"TCP", "ModbusTCP"}, f.comboProt.Items.Cast(Of String)())
