@@ -813,8 +813,8 @@ cmdConn_Click_Error:
 
 		ElseIf Mid(strData, 7, 1) = "S" Then
 			newProtocol = Mid(strData, 8, 1)
-			' newProtocol holds a one-character string, and the comparison with 0 converts it to a
-			' number. "0" selects TCP and any other digit selects ModbusTCP.
+			' newProtocol is a Byte, so the assignment turns the one-digit text into its number. 0
+			' selects TCP and any other digit selects ModbusTCP.
 			If newProtocol = 0 Then
 				comboProt.SelectedIndex = 0
 			Else
